@@ -17,8 +17,10 @@ Module WS_RAM
         Next
     End Sub
 
-    ' Writes size bytes of data to SRAM, 256 bytes a command.
+    ' Sets the cartridge up and writes size bytes of data to SRAM, 256 bytes a command.
     Public Sub SRAM_WHITE_256BYTE(data() As Byte, size As Integer)
+        WS初期設定()
+        WSMMC2003()
         For offset As Integer = 0 To size - 1 Step &H100
             If (offset And &HFFFF) = 0 Then ポート書込(PORT_SRAMバンク, offset >> 16)
             Dim n As Integer = Math.Min(&H100, size - offset)
