@@ -41,7 +41,7 @@ Friend Module カートリッジ
 End Module
 
 ' Answers the modal dialogs that the program opens next, in order, from a timer that ticks in
-' their modal loops. A dialog beyond the answers given is cancelled and counted.
+' their modal loops. A dialog that no answer fits is cancelled and counted.
 Friend Class ダイアログ応答
     Implements IDisposable
 
@@ -60,12 +60,13 @@ Friend Class ダイアログ応答
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
             If f.Modal AndAlso f.Visible AndAlso handled.Add(f) Then
                 Captions.Add(f.Text)
-                If answers.Count > 0 Then
+                Try
                     answers.Dequeue()(f)
-                Else
+                Catch
+                    ' No answer left, or not the dialog that the answer was for.
                     Unexpected += 1
                     f.DialogResult = DialogResult.Cancel
-                End If
+                End Try
             End If
         Next
     End Sub
