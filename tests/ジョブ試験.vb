@@ -16,6 +16,31 @@ Public Class 起動と接続
     End Sub
 
     <Fact>
+    Public Sub 同じ名前のプロセスが動いていれば多重起動を断り閉じる()
+        ' A copy of sleep that carries this process's name stands for another running copy.
+        Dim copy As String = IO.Path.Combine(カートリッジ.一時フォルダ(), Process.GetCurrentProcess.ProcessName)
+        IO.File.Copy("/bin/sleep", copy)
+        Using other As Process = Process.Start(copy, "60")
+            Try
+                Dim text As String = Nothing
+                Dim a = 押す(Sub() 起動(Nothing),
+                           Sub(d)
+                               ' Mono's message box keeps its text in this field.
+                               text = CStr(d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d))
+                               d.DialogResult = DialogResult.OK
+                           End Sub)
+                Assert.Equal({"SFメモリ書換"}, a.Captions)
+                Assert.Equal("多重起動はできません。", text)
+                Assert.False(f.Visible)
+                Assert.Empty(f.ComboBox_ROM_SIZE.Items)
+                Assert.Equal(0, オープンＳＷ)
+            Finally
+                other.Kill()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 接続すると使用出来て装置がなければ使用出来ない()
         接続(カートリッジ.作る(&H20000, 0, 1))
         Assert.Contains("カメレオンＵＳＢ吸い出し機を使用出来ます。", ログ())
