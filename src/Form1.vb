@@ -638,8 +638,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs the header parse on a file instead of the cartridge. It only fills ReadData and the
-    ''' display and does not write a file.
+    ''' Runs the header parse on a file instead of the cartridge. It fills ReadData and the
+    ''' display and, as the ROM dump does, saves ReadData through the save dialog.
     ''' </summary>
     Private Sub ROM情報ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ROM情報ToolStripMenuItem.Click
 
@@ -664,7 +664,8 @@ Public Class Form1
             Dim bs As FileStream
             Dim br As BinaryReader
             bs = New FileStream(FileToRead, FileMode.Open, FileAccess.Read)
-            ' An empty file gives an empty array, which then fails the 16-byte header index below.
+            ' An empty file gives an empty array; a file shorter than the 16-byte header gets the
+            ' guidance below.
             ' A file over 2 GB overflows CInt.
             ReDim TemporaryReadData(CInt(bs.Length - 1))
             br = New BinaryReader(bs)
@@ -674,7 +675,7 @@ Public Class Form1
 
             ReadData = DirectCast(TemporaryReadData.Clone(), Byte())
 
-            If ReadData(ReadData.Length - 16) = &HEA Then
+            If ReadData.Length >= 16 AndAlso ReadData(ReadData.Length - 16) = &HEA Then
                 Dim W As Object() = New Object(3) {}
                 W = WS_T_H_M()
                 WS_TITLE.Text = CStr(W(0))
@@ -727,7 +728,7 @@ Public Class Form1
                     ANS = MsgBox("サム不一致です。" + vbCrLf + "保存しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation Or MsgBoxStyle.Critical, "サム不一致")
                 End If
                 If ANS = 6 Then
-                    LIST_MSG("ROM：保存完了")
+                    If ファイル保存(ReadData, CStr(W(0)), If(RadioButton_拡張子WS.Checked, "WSファイル|*.ws", "WSCファイル|*.wsc")) Then LIST_MSG("ROM：保存完了")
                 End If
 
                 Button_ROM吸い出し.Enabled = True

@@ -157,14 +157,16 @@ Module WS_ROM
         Form1.ProgressBar1.Value = Form1.ProgressBar1.Minimum
     End Sub
 
-    ' Shows the save dialog with filter and name as the suggested file name, and writes data to
-    ' the chosen file.
-    Public Sub ファイル保存(data() As Byte, name As String, filter As String)
+    ' Shows the save dialog with filter and name as the suggested file name, writes data to the
+    ' chosen file, and returns whether it was written.
+    Public Function ファイル保存(data() As Byte, name As String, filter As String) As Boolean
         Form1.SaveFileDialog1.Filter = filter
         Form1.SaveFileDialog1.FileName = name
         If Form1.SaveFileDialog1.ShowDialog(Form1) = DialogResult.OK Then
             IO.File.WriteAllBytes(Form1.SaveFileDialog1.FileName, data)
+            Return True
         End If
-    End Sub
+        Return False
+    End Function
 
 End Module

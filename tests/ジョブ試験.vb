@@ -216,7 +216,8 @@ Public Class ROM
             起動(Nothing)
             f.ファイルToolStripMenuItem.Visible = True
             f.ROM情報ToolStripMenuItem.Enabled = True
-            Dim a = 押す(AddressOf f.ROM情報ToolStripMenuItem.PerformClick, ダイアログ応答.ファイル(rom))
+            Dim saved As String = IO.Path.Combine(カートリッジ.一時フォルダ(), "saved.wsc")
+            Dim a = 押す(AddressOf f.ROM情報ToolStripMenuItem.PerformClick, ダイアログ応答.ファイル(rom), ダイアログ応答.ファイル(saved))
             Assert.Equal(0, a.Unexpected)
             Assert.Equal("試験カートリッジ", f.WS_TITLE.Text)
             Assert.Equal("EEPROM 16Kbit", f.WS_RAM_SIZE.Text)
