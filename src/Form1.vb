@@ -66,12 +66,12 @@ Public Class Form1
     End Sub
 
     Private Sub カメレオンＵＳＢファームウエア読込()
-        Dim c() As Byte = DirectCast(My.Resources.GPFWF_WS.Clone, Byte())
+        Dim c() As Byte = My.Resources.GPFWF_WS
         ' The VB upper bound 4096 gives 4097 bytes. A longer resource is truncated and a shorter
         ' one is zero-padded to this length.
         ReDim Preserve c(4096)
 
-        fw_bin = DirectCast(c.Clone, Byte())
+        fw_bin = c
     End Sub
 
     Private Sub カメレオン接続_Click(sender As Object, e As EventArgs) Handles PIC32接続_Menu.Click
@@ -216,8 +216,7 @@ Public Class Form1
         ' Both the cartridge header and the debug file path require ReadData to hold at least 16
         ' bytes. A shorter buffer makes this index negative and throws IndexOutOfRangeException.
         If ReadData(ReadData.Length - 16) = &HEA Then
-            Dim W As Object() = New Object(3) {}
-            W = WS_T_H_M()
+            Dim W As Object() = WS_T_H_M()
             WS_TITLE.Text = CStr(W(0))
             WS_TYPE.Text = CStr(W(3))
             ' Only the exact text "モノクロ" selects .ws. Every other type selects .wsc.
@@ -226,14 +225,12 @@ Public Class Form1
             Else
                 RadioButton_拡張子WSC.Checked = True
             End If
-            Dim R_ As Object() = New Object(1) {}
-            R_ = WS_ROMサイズ()
+            Dim R_ As Object() = WS_ROMサイズ()
             WS_ROM_SIZE.Text = CStr(R_(0))
             ' R_(1) must be a valid index into the ROM list (0 to 10) and R2(1) into the RAM list
             ' (0 to 9). Any other value makes SelectedIndex throw.
             ComboBox_ROM_SIZE.SelectedIndex = CInt(R_(1))
-            Dim R2 As Object() = New Object(1) {}
-            R2 = WS_RAMサイズ()
+            Dim R2 As Object() = WS_RAMサイズ()
             WS_RAM_SIZE.Text = CStr(R2(0))
             ComboBox_RAM_SIZE_TYPE.SelectedIndex = CInt(R2(1))
 
@@ -337,8 +334,7 @@ Public Class Form1
         プログレスバー設定3()
 
         ' Index 0 holds the calculated sum, 1 the header sum and 2 whether they match.
-        Dim T_V_C As Object() = New Object(2) {}
-        T_V_C = WS_サム判定()
+        Dim T_V_C As Object() = WS_サム判定()
         If T_V_C(2) = True Then
             LIST_MSG("ROM：吸い出し状況 [サムOK (CAL:" & T_V_C(0) & " / HEAD:" & T_V_C(1) & ")]")
         Else
@@ -673,11 +669,10 @@ Public Class Form1
             br.Close()
             bs.Close()
 
-            ReadData = DirectCast(TemporaryReadData.Clone(), Byte())
+            ReadData = TemporaryReadData
 
             If ReadData.Length >= 16 AndAlso ReadData(ReadData.Length - 16) = &HEA Then
-                Dim W As Object() = New Object(3) {}
-                W = WS_T_H_M()
+                Dim W As Object() = WS_T_H_M()
                 WS_TITLE.Text = CStr(W(0))
                 WS_TYPE.Text = CStr(W(3))
                 If WS_TYPE.Text = "モノクロ" Then
@@ -685,12 +680,10 @@ Public Class Form1
                 Else
                     RadioButton_拡張子WSC.Checked = True
                 End If
-                Dim R_ As Object() = New Object(1) {}
-                R_ = WS_ROMサイズ()
+                Dim R_ As Object() = WS_ROMサイズ()
                 WS_ROM_SIZE.Text = CStr(R_(0))
                 ComboBox_ROM_SIZE.SelectedIndex = CInt(R_(1))
-                Dim R2 As Object() = New Object(1) {}
-                R2 = WS_RAMサイズ()
+                Dim R2 As Object() = WS_RAMサイズ()
                 WS_RAM_SIZE.Text = CStr(R2(0))
                 ComboBox_RAM_SIZE_TYPE.SelectedIndex = CInt(R2(1))
 
@@ -711,8 +704,7 @@ Public Class Form1
                 LIST_MSG("ROM情報取得OK")
                 LIST_MSG("")
 
-                Dim T_V_C As Object() = New Object(2) {}
-                T_V_C = WS_サム判定()
+                Dim T_V_C As Object() = WS_サム判定()
                 If T_V_C(2) = True Then
                     LIST_MSG("ROM：サムOK [CAL:" & T_V_C(0) & " / HEAD:" & T_V_C(1) & "]")
                 Else
