@@ -358,12 +358,12 @@ Public Class Form1
             filter_str = "WSCファイル|*.wsc"
         End If
 
-        ' 6 is the Yes result. ANS defaults to 6, so a matching checksum saves without asking.
-        Dim ANS As Integer = 6
+        ' ANS defaults to Yes, so a matching checksum saves without asking.
+        Dim ANS As Integer = MsgBoxResult.Yes
         If T_V_C(2) = False Then
             ANS = MsgBox("サム不一致です。" + vbCrLf + "保存しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation Or MsgBoxStyle.Critical, "サム不一致")
         End If
-        If ANS = 6 Then
+        If ANS = MsgBoxResult.Yes Then
             ファイル保存(ReadData, title_label, filter_str)
         End If
 
@@ -444,7 +444,7 @@ Public Class Form1
             ' For EEPROM, unprotect and then the two-byte command must come before the reads. They
             ' are sent once and cover both passes.
             EEP_unprotect(ram_size)
-            D(0) = &HD0
+            D(0) = CMD_ウエイト
             D(1) = &H14
             カメレオンコマンド書込(D, 2)
             WS_EEP_READ(ram_size)
@@ -478,11 +478,11 @@ Public Class Form1
 
         ' With SAVE unchecked, no file is written even after a good read.
         If SAVE.Checked = True Then
-            Dim ANS As Integer = 6
+            Dim ANS As Integer = MsgBoxResult.Yes
             If CRC_ERROR_SW = True Then
                 ANS = MsgBox("CRC32不一致です。" + vbCrLf + "保存しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation Or MsgBoxStyle.Critical, "CRC32不一致")
             End If
-            If ANS = 6 Then
+            If ANS = MsgBoxResult.Yes Then
                 Dim title_label As String = WS_TITLE.Text
                 If title_label = "不明" Then
                     title_label = ""
@@ -581,7 +581,7 @@ Public Class Form1
             WS初期設定()
             WSMMC2003()
             EEP_unprotect(ram_size)
-            D(0) = &HD0
+            D(0) = CMD_ウエイト
             D(1) = &H14
             カメレオンコマンド書込(D, 2)
             ' The first True setting wins and gives 4, 2 or 1. If none of the three is True,
@@ -601,7 +601,7 @@ Public Class Form1
             ' The verify read re-initialises and repeats unprotect and the command before reading
             ' back, the same order the read path uses.
             EEP_unprotect(ram_size)
-            D(0) = &HD0
+            D(0) = CMD_ウエイト
             D(1) = &H14
             カメレオンコマンド書込(D, 2)
             WS_EEP_READ(ram_size)
@@ -715,11 +715,11 @@ Public Class Form1
                 LIST_MSG("ROM：吸い出し完了")
                 LIST_MSG("")
 
-                Dim ANS As Integer = 6
+                Dim ANS As Integer = MsgBoxResult.Yes
                 If T_V_C(2) = False Then
                     ANS = MsgBox("サム不一致です。" + vbCrLf + "保存しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation Or MsgBoxStyle.Critical, "サム不一致")
                 End If
-                If ANS = 6 Then
+                If ANS = MsgBoxResult.Yes Then
                     If ファイル保存(ReadData, CStr(W(0)), If(RadioButton_拡張子WS.Checked, "WSファイル|*.ws", "WSCファイル|*.wsc")) Then LIST_MSG("ROM：保存完了")
                 End If
 
