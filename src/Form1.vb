@@ -76,7 +76,7 @@ Public Class Form1
 
     Private Sub カメレオン接続_Click(sender As Object, e As EventArgs) Handles PIC32接続_Menu.Click
 
-        Dim rogon(16) As Byte
+        Dim logon(16) As Byte
         Dim time_txt As String
         time_txt = Format(Now(), "mmss")
 
@@ -84,20 +84,20 @@ Public Class Form1
         Application.DoEvents()
 
         'ログオンキー生成
-        rogon(0) = CByte(Mid(time_txt, 1, 1))
-        rogon(1) = CByte(Mid(time_txt, 2, 1))
-        rogon(2) = CByte(Mid(time_txt, 3, 1))
-        rogon(3) = CByte(Mid(time_txt, 4, 1))
-        rogon(4) = &H0
+        logon(0) = CByte(Mid(time_txt, 1, 1))
+        logon(1) = CByte(Mid(time_txt, 2, 1))
+        logon(2) = CByte(Mid(time_txt, 3, 1))
+        logon(3) = CByte(Mid(time_txt, 4, 1))
+        logon(4) = &H0
 
         'オープン
         CUSB_HANDLE = 0
         ' A return of 0 is treated as success. カメレオン初期設定 runs after this whether or not the open
         ' worked.
-        If DLL_USB_INIT(CUSB_HANDLE, fw_bin, rogon) = 0 Then
+        If DLL_USB_INIT(CUSB_HANDLE, fw_bin, logon) = 0 Then
             オープンＳＷ = 1
             PIC32接続_Menu.Enabled = False
-            PI32切断_Menu.Enabled = True
+            PIC32切断_Menu.Enabled = True
             GroupBox_ROM情報.Enabled = True
             最終行削除()
             LIST_MSG("カメレオンＵＳＢ吸い出し機を使用出来ます。")
@@ -114,7 +114,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub カメレオン切断_Click(sender As Object, e As EventArgs) Handles PI32切断_Menu.Click
+    Private Sub カメレオン切断_Click(sender As Object, e As EventArgs) Handles PIC32切断_Menu.Click
 
         If オープンＳＷ = 0 Then
             LIST_MSG("カメレオンＵＳＢ吸い出し機を終了出来ません。")
@@ -127,7 +127,7 @@ Public Class Form1
         If DLL_USB_CLOSE(CUSB_HANDLE) = 0 Then
             オープンＳＷ = 0
             PIC32接続_Menu.Enabled = True
-            PI32切断_Menu.Enabled = False
+            PIC32切断_Menu.Enabled = False
             クリア()
             GroupBox_ROM情報.Enabled = False
             Button_ROM情報取得.Enabled = True
@@ -318,7 +318,7 @@ Public Class Form1
         GroupBox_RAM.Enabled = False '吸い出し中は選択できない
         Button_カートリッジ交換.Enabled = False '吸い出し中は選択できない
         保存設定ToolStripMenuItem.Enabled = False
-        PI32切断_Menu.Enabled = False
+        PIC32切断_Menu.Enabled = False
 
         プログレスバー設定1(0, rom_size - 1)
         LIST_MSG("ROM：吸い出し開始")
@@ -371,7 +371,7 @@ Public Class Form1
         GroupBox_RAM.Enabled = True
         Button_カートリッジ交換.Enabled = True
         保存設定ToolStripMenuItem.Enabled = True
-        PI32切断_Menu.Enabled = True
+        PIC32切断_Menu.Enabled = True
 
         ポート出力L()
 
@@ -418,7 +418,7 @@ Public Class Form1
         GroupBox_ROM.Enabled = False 'RAM読込中は選択できない
         Button_カートリッジ交換.Enabled = False 'RAM読込中は選択できない
         保存設定ToolStripMenuItem.Enabled = False
-        PI32切断_Menu.Enabled = False
+        PIC32切断_Menu.Enabled = False
 
         プログレスバー設定1(0, ram_size * 2 - 1)
         LIST_MSG("RAM：読込開始")
@@ -496,7 +496,7 @@ Public Class Form1
         GroupBox_ROM.Enabled = True
         Button_カートリッジ交換.Enabled = True
         保存設定ToolStripMenuItem.Enabled = True
-        PI32切断_Menu.Enabled = True
+        PIC32切断_Menu.Enabled = True
 
         ポート出力L()
 
@@ -540,7 +540,7 @@ Public Class Form1
         GroupBox_ROM.Enabled = False 'RAM書込中は選択できない
         Button_カートリッジ交換.Enabled = False 'RAM書込中は選択できない
         保存設定ToolStripMenuItem.Enabled = False
-        PI32切断_Menu.Enabled = False
+        PIC32切断_Menu.Enabled = False
 
         ' Cancelling the dialog must restore exactly the controls disabled above, because the
         ' normal re-enable at the end is skipped.
@@ -550,7 +550,7 @@ Public Class Form1
             GroupBox_ROM.Enabled = True
             Button_カートリッジ交換.Enabled = True
             保存設定ToolStripMenuItem.Enabled = True
-            PI32切断_Menu.Enabled = True
+            PIC32切断_Menu.Enabled = True
             Exit Sub
         End If
 
@@ -571,7 +571,7 @@ Public Class Form1
         ' Before the verify read, the cartridge is re-initialised so the read-back starts from the
         ' same state as a normal read.
         If type = 1 Then
-            SRAM_WHITE_256BYTE(WriteData, ram_size)
+            SRAM_WRITE_256BYTE(WriteData, ram_size)
             LIST_MSG("RAM：書込確認中")
             My.Application.DoEvents()
             WS初期設定()
@@ -593,7 +593,7 @@ Public Class Form1
             ElseIf My.Settings.EEP高速 = True Then
                 WP_TIME = 1
             End If
-            EEP_WHITE(WriteData, ram_size, WP_TIME)
+            EEP_WRITE(WriteData, ram_size, WP_TIME)
             LIST_MSG("RAM：書込確認中")
             My.Application.DoEvents()
             WS初期設定()
@@ -627,7 +627,7 @@ Public Class Form1
         GroupBox_ROM.Enabled = True
         Button_カートリッジ交換.Enabled = True
         保存設定ToolStripMenuItem.Enabled = True
-        PI32切断_Menu.Enabled = True
+        PIC32切断_Menu.Enabled = True
 
         ポート出力L()
 

@@ -18,7 +18,7 @@ Module WS_RAM
     End Sub
 
     ' Sets the cartridge up and writes size bytes of data to SRAM, 256 bytes a command.
-    Public Sub SRAM_WHITE_256BYTE(data() As Byte, size As Integer)
+    Public Sub SRAM_WRITE_256BYTE(data() As Byte, size As Integer)
         WS初期設定()
         WSMMC2003()
         For offset As Integer = 0 To size - 1 Step &H100
@@ -66,7 +66,7 @@ Module WS_RAM
     End Sub
 
     ' Writes size bytes of data to EEPROM word by word, waiting WP_TIME ms after each.
-    Public Sub EEP_WHITE(data() As Byte, size As Integer, WP_TIME As Integer)
+    Public Sub EEP_WRITE(data() As Byte, size As Integer, WP_TIME As Integer)
         For w As Integer = 0 To size \ 2 - 1
             ポート書込(PORT_EEPデータ, data(2 * w))
             ポート書込(PORT_EEPデータ + 1, data(2 * w + 1))

@@ -58,7 +58,7 @@ Public Class 起動と接続
     <Fact>
     Public Sub 切断すると画面が戻り終了しました()
         情報取得(カートリッジ.作る(&H20000, 0, 1))
-        f.PI32切断_Menu.PerformClick()
+        f.PIC32切断_Menu.PerformClick()
         Assert.Contains("カメレオンＵＳＢ吸い出し機を終了しました。", ログ())
         Assert.Equal("----", f.WS_TITLE.Text)
         Assert.Equal(0, f.ComboBox_ROM_SIZE.SelectedIndex)
@@ -302,7 +302,7 @@ Public Class RAM
         Assert.True(f.GroupBox_ROM.Enabled)
         Assert.True(f.Button_カートリッジ交換.Enabled)
         Assert.True(f.保存設定ToolStripMenuItem.Enabled)
-        Assert.True(f.PI32切断_Menu.Enabled)
+        Assert.True(f.PIC32切断_Menu.Enabled)
     End Sub
 
 End Class
