@@ -1,4 +1,4 @@
-' One test a job of shared/JOBS.md, through Form1 as the program starts it, with the device
+' One test for each thing the program offers, through Form1 as the program starts it, with the device
 ' stand-in holding a cartridge image made here.
 Imports WS吸い出し2_カメレオン.My
 
